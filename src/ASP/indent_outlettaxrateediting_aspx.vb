@@ -1,6 +1,7 @@
 Namespace ASP
     Partial Public Class indent_outlettaxrateediting_aspx
         Inherits Global.OutletTaxRateEditing
+        Implements System.Web.SessionState.IRequiresSessionState
 
         ''' <summary>
         ''' Shared by every instance of this page type. The first constructor fills these fields;
