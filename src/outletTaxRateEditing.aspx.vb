@@ -33,6 +33,7 @@ Partial Class OutletTaxRateEditing
                 Else
                     hdnDecimalRound.Value = 2
                 End If
+                InitialiseRepeater()
             End If
         Catch ex As Exception
             Dim _genFun As New GenFunction
