@@ -6,6 +6,7 @@ CREATE TABLE IF NOT EXISTS store (
     st_code varchar(20) PRIMARY KEY,
     stc_desc varchar(100) NOT NULL,
     ho_code varchar(20) NOT NULL,
+    -- The page lists the stores of status '1'.
     stc_status varchar(1) NOT NULL DEFAULT '1'
 );
 CREATE TABLE IF NOT EXISTS med_category (

@@ -8,8 +8,7 @@ Public Class PageTests
     <Fact>
     Public Sub OpenPage_SignedIn_RendersWithStoredDecimalsOrTwo()
         Site.Sql("DELETE FROM ho_param")
-        Dim page As New PageSession()
-        page.SignIn("U1", "H1")
+        Dim page As PageSession = PageSession.SignedIn("U1", "H1")
         Dim html As String = page.Open()
         Assert.Contains("Rate Editing", html)
         Assert.Contains("id=""txtStore""", html)
@@ -18,8 +17,7 @@ Public Class PageTests
         Assert.Equal("2", page.Value("hdnDecimalRound"))
 
         Site.SetDecimals(3)
-        page = New PageSession()
-        page.SignIn("U1", "H1")
+        page = PageSession.SignedIn("U1", "H1")
         page.Open()
         Assert.Equal("3", page.Value("hdnDecimalRound"))
     End Sub
@@ -34,8 +32,7 @@ Public Class PageTests
     <Fact>
     Public Sub LoadAjax_Store_ListsOnlyTheSessionsHeadOffice()
         Dim id As String = Site.Seed(), other As String = Site.Seed()
-        Dim page As New PageSession()
-        page.SignIn("U" & id, "H" & id)
+        Dim page As PageSession = PageSession.SignedIn("U" & id, "H" & id)
         Dim list As String = page.LoadAjax("Type", "Store", "sFilter", "store")
         Assert.Contains("javascript:SelectStore('Store " & id & "','S" & id & "');", list)
         Assert.Contains("<span style='color:red'>store</span> " & id, list)
@@ -45,8 +42,7 @@ Public Class PageTests
     <Fact>
     Public Sub LoadAjax_Category_ListsMatchingCategories()
         Dim id As String = Site.Seed()
-        Dim page As New PageSession()
-        page.SignIn("U" & id, "H" & id)
+        Dim page As PageSession = PageSession.SignedIn("U" & id, "H" & id)
         Assert.Contains("javascript:SelectCategory('Category " & id & "','C" & id & "');", page.LoadAjax("Type", "Category", "sFilter", id))
     End Sub
 
@@ -56,8 +52,7 @@ Public Class PageTests
         ' A second item of another category in the same store.
         Site.Sql("INSERT INTO item VALUES ('J' || @p0, 'Item ' || @p0 || ' syrup', NULL, 'C' || @p1, NULL, 'Y');" &
                  " INSERT INTO item_stock VALUES ('J' || @p0, 'GRN', 'D3' || @p0, 1, 'S' || @p0, NULL, 'B3', 5, 4, 4.5, NULL)", id, other)
-        Dim page As New PageSession()
-        page.SignIn("U" & id, "H" & id)
+        Dim page As PageSession = PageSession.SignedIn("U" & id, "H" & id)
         Dim inStore As String = page.LoadAjax("Type", "Items", "sFilter", "item", "sStoreFilter", "S" & id, "sCatFilter", "")
         Assert.Contains("javascript:SelectMedicine('Item " & id & "','I" & id & "','IA" & id & "','C" & id & "','Category " & id & "','CA" & id & "','Y','T" & id & "','Tax5 " & id & "','5.00');", inStore)
         Assert.Contains("'J" & id & "'", inStore)
@@ -70,8 +65,7 @@ Public Class PageTests
     <Fact>
     Public Sub LoadAjax_TaxAndRepTax_ListTaxesAndHandBackTheBox()
         Dim id As String = Site.Seed()
-        Dim page As New PageSession()
-        page.SignIn("U" & id, "H" & id)
+        Dim page As PageSession = PageSession.SignedIn("U" & id, "H" & id)
         Assert.Contains("javascript:SelectTax('Tax12 " & id & "','U" & id & "','12.00','txtTax');", page.LoadAjax("Type", "Tax", "sFilter", "tax12 " & id, "CtrlId", "txtTax"))
         Dim rowBox As String = "rptRateEditing_ctl01_txtReviTaxCode_0"
         Assert.Contains("javascript:SelectRepTax('Tax5 " & id & "','T" & id & "','5.00','" & rowBox & "');", page.LoadAjax("Type", "RepTax", "sFilter", "tax5 " & id, "CtrlId", rowBox))
@@ -81,8 +75,7 @@ Public Class PageTests
     Public Sub LoadAjax_ErrorPaths()
         Dim notSignedIn As New PageSession()
         Assert.Contains("Session Expired", notSignedIn.LoadAjax("Type", "Store", "sFilter", "a"))
-        Dim page As New PageSession()
-        page.SignIn("U1", "H1")
+        Dim page As PageSession = PageSession.SignedIn("U1", "H1")
         Assert.Contains("No Data Found", page.LoadAjax("Type", "Category", "sFilter", Guid.NewGuid().ToString()))
         Assert.Equal("Error Happens", page.LoadAjax("Type", "Store"))
     End Sub

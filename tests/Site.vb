@@ -70,9 +70,12 @@ Public Class PageSession
         Return _client.GetAsync(url).Result
     End Function
 
-    Public Sub SignIn(ByVal userCode As String, ByVal hoCode As String)
-        GetResponse("/Login.aspx?UserCode=" & userCode & "&HoCode=" & hoCode)
-    End Sub
+    ''' <summary>A new visit, signed in through the stand-in.</summary>
+    Public Shared Function SignedIn(ByVal userCode As String, ByVal hoCode As String) As PageSession
+        Dim page As New PageSession()
+        page.GetResponse("/Login.aspx?UserCode=" & userCode & "&HoCode=" & hoCode)
+        Return page
+    End Function
 
     Public Function Open() As String
         Html = GetResponse(Site.PageUrl).Content.ReadAsStringAsync().Result
@@ -82,8 +85,7 @@ Public Class PageSession
 
     ''' <summary>Signs in to the seeded head office and shows the seeded item's batches.</summary>
     Public Shared Function OpenItem(ByVal id As String) As PageSession
-        Dim page As New PageSession()
-        page.SignIn("U" & id, "H" & id)
+        Dim page As PageSession = SignedIn("U" & id, "H" & id)
         page.Open()
         page.Post("btnItemDetails", "txtStore", "Store " & id, "hdnStore", "S" & id, "txtItem", "Item " & id, "hdnItem", "I" & id,
                   "hdnMRPLessStk", CStr(Site.Sql("SELECT itc_mrpless_stockval FROM item WHERE it_code = 'I' || @p0", id)))
