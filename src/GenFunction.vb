@@ -11,7 +11,7 @@ Namespace Cylaza.Sysatro.CAS
     ''' </summary>
     Public Class GenFunction
         ' Where a request without a signed-in user is sent.
-        Public Const SignInUrl As String = "~/Login.aspx"
+        Private Const SignInUrl As String = "~/Login.aspx"
 
         Public Sub CheckSession()
             ' Without a user code in the session the browser goes to the sign-in page, and the
