@@ -4,7 +4,7 @@
 # Run as root. Prints the sign-in URL.
 set -euo pipefail
 cd "$(dirname "$0")"
-ROOT=$PWD SITE=$PWD/src RUN=$PWD/.run
+SITE=$PWD/src RUN=$PWD/.run
 PORT=${PORT:-8080} FCGI_PORT=${FCGI_PORT:-9090}
 export DOTNET_CLI_TELEMETRY_OPTOUT=1 DOTNET_NOLOGO=1
 
