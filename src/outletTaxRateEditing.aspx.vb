@@ -232,7 +232,7 @@ Partial Class OutletTaxRateEditing
                     SbOp.AppendLine("<Ul>")
                 End If
                 For Each dr As DataRow In dt.Rows
-                    SbOp.AppendLine("<li><a href=""javascript:SelectMedicine('" & JsArg(dr("ITC_DESC").ToString()) & "','" & HttpContext.Current.Server.UrlEncode(dr("IT_CODE")) & "','" & JsArg(dr("ITC_ALIAS").ToString()) & "','" & JsArg(dr("MC_CODE").ToString()) & "','" & JsArg(dr("MCC_DESC").ToString()) & "','" & JsArg(dr("MCC_ALIAS").ToString()) & "','" & JsArg(dr("ITC_MRPLESS_STOCKVAL").ToString()) & "','" & JsArg(dr("TX_CODE").ToString()) & "','" & JsArg(dr("TXC_DESC").ToString()) & "','" & JsArg(dr("TXN_SALPER").ToString()) & "');"">" & HighlightMatch(dr("ITC_DESC").ToString() & "(" & dr("ITC_ALIAS").ToString() & ")", paramData.Item("sFilter")) & "</a></li>")
+                    SbOp.AppendLine("<li><a href=""javascript:SelectMedicine('" & JsArg(dr("ITC_DESC").ToString()) & "','" & JsArg(dr("IT_CODE").ToString()) & "','" & JsArg(dr("ITC_ALIAS").ToString()) & "','" & JsArg(dr("MC_CODE").ToString()) & "','" & JsArg(dr("MCC_DESC").ToString()) & "','" & JsArg(dr("MCC_ALIAS").ToString()) & "','" & JsArg(dr("ITC_MRPLESS_STOCKVAL").ToString()) & "','" & JsArg(dr("TX_CODE").ToString()) & "','" & JsArg(dr("TXC_DESC").ToString()) & "','" & JsArg(dr("TXN_SALPER").ToString()) & "');"">" & HighlightMatch(dr("ITC_DESC").ToString() & "(" & dr("ITC_ALIAS").ToString() & ")", paramData.Item("sFilter")) & "</a></li>")
                 Next
                 If dt.Rows.Count > 0 Then
                     SbOp.AppendLine("</Ul>")

@@ -55,6 +55,9 @@ Public Class BrowserTests
     Public Sub ReviseAndSave_AsAPersonDoes()
         Site.SetDecimals(2)
         Dim id As String = Site.Seed()
+        ' An item code with a quote, a percent sign and a space reaches the page as it is stored.
+        Site.Sql("INSERT INTO item SELECT 'I''5% ' || @p0, itc_desc, itc_alias, mc_code, tx_code, itc_mrpless_stockval FROM item WHERE it_code = 'I' || @p0;" &
+                 " UPDATE item_stock SET it_code = 'I''5% ' || @p0 WHERE it_code = 'I' || @p0; DELETE FROM item WHERE it_code = 'I' || @p0", id)
         SignIn(id)
         PickItem(id)
         Assert.Equal("Category " & id, _driver.FindElement(By.Id("txtCategory")).GetAttribute("value"))
