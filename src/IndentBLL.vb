@@ -75,14 +75,15 @@ Namespace Cylaza.Sysatro.CAS.Domain
                     For Each row As OutletRateEditingDto In rows
                         Using cmd As New NpgsqlCommand("WITH batch AS (UPDATE item_stock SET sale_rate = @rate, tx_code = @tax" &
                                                        " WHERE it_code = @item AND itc_docno = @docno AND itc_doctype = @doctype AND itc_slno = @slno RETURNING it_code)" &
-                                                       " INSERT INTO rate_edit_log (it_code, itc_docno, itc_doctype, itc_slno, prev_value, curr_value)" &
-                                                       " SELECT @item, @docno, @doctype, @slno, @prev, @curr FROM batch", con, tran)
+                                                       " INSERT INTO rate_edit_log (it_code, itc_docno, itc_doctype, itc_slno, original_mrp, prev_value, curr_value)" &
+                                                       " SELECT @item, @docno, @doctype, @slno, @original, @prev, @curr FROM batch", con, tran)
                             cmd.Parameters.AddWithValue("@rate", row.Mrp)
                             cmd.Parameters.AddWithValue("@tax", row.TaxCode)
                             cmd.Parameters.AddWithValue("@item", itemCode)
                             cmd.Parameters.AddWithValue("@docno", row.ItemDocNo)
                             cmd.Parameters.AddWithValue("@doctype", row.DocType)
                             cmd.Parameters.AddWithValue("@slno", row.SlNo)
+                            cmd.Parameters.AddWithValue("@original", row.OriginalMrp)
                             cmd.Parameters.AddWithValue("@prev", row.PrevValue)
                             cmd.Parameters.AddWithValue("@curr", row.CurrValue)
                             If cmd.ExecuteNonQuery() = 0 Then Return False

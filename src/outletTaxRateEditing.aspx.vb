@@ -123,6 +123,7 @@ Partial Class OutletTaxRateEditing
                             End If
                             Dim objRateEditingDto As New Core.OutletRateEditingDto
                             objRateEditingDto.Mrp = txtRate.Value
+                            SaleRate = Val(hdnSaleRate.Value)
                             objRateEditingDto.OriginalMrp = SaleRate
                             objRateEditingDto.TaxCode = hdnReviTaxCode.Value
                             objRateEditingDto.ItemDocNo = hdnDocNo.Value

@@ -50,6 +50,8 @@ CREATE TABLE IF NOT EXISTS rate_edit_log (
     itc_docno varchar(20) NOT NULL,
     itc_doctype varchar(10) NOT NULL,
     itc_slno integer NOT NULL,
+    -- The batch's sale rate before the change.
+    original_mrp numeric(18,4),
     prev_value text,
     curr_value text,
     edited_on timestamp NOT NULL DEFAULT now()

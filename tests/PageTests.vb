@@ -113,9 +113,9 @@ Public Class PageTests
         Assert.Contains("ShowError('Info','Data saved successfully');", page.Scripts)
         Assert.Equal("18.5000|U" & id, Site.Sql("SELECT sale_rate || '|' || tx_code FROM item_stock WHERE itc_docno = 'D1' || @p0", id))
         Assert.Equal("16.5000|T" & id, Site.Sql("SELECT sale_rate || '|' || tx_code FROM item_stock WHERE itc_docno = 'D2' || @p0", id))
-        Assert.Equal("( Item " & id & " Batch : B1" & id & " Sale Rate : 15.00 Tax : Tax5 " & id & " Tax Code : T" & id & " )|" &
+        Assert.Equal("15.0000|( Item " & id & " Batch : B1" & id & " Sale Rate : 15.00 Tax : Tax5 " & id & " Tax Code : T" & id & " )|" &
                      "( Item " & id & " Batch : B1" & id & " Sale Rate : 18.5 Tax : Tax12 " & id & " Tax Code : U" & id & " )",
-                     Site.Sql("SELECT prev_value || '|' || curr_value FROM rate_edit_log WHERE itc_docno = 'D1' || @p0", id))
+                     Site.Sql("SELECT original_mrp || '|' || prev_value || '|' || curr_value FROM rate_edit_log WHERE itc_docno = 'D1' || @p0", id))
         ' The page is cleared for the next item.
         Assert.Equal("", page.Value("txtStore"))
         Assert.DoesNotContain("hdnBatch", page.Html)
