@@ -110,7 +110,7 @@ Partial Class OutletTaxRateEditing
                                 _genFun.RunScript(Me, "ShowError('Warning','Enter the revised sale rate');", False)
                                 txtRate.Focus()
                                 Exit Sub
-                            ElseIf Val(txtRate.Value) = 0 Then
+                            ElseIf Val(txtRate.Value) <= 0 Then
                                 _genFun.RunScript(Me, "ShowError('Warning','Revised amount should be greater than zero ');", False)
                                 txtRate.Focus()
                                 Exit Sub
@@ -170,7 +170,7 @@ Partial Class OutletTaxRateEditing
                 ' three of tax text, tax code and rate.
                 If lstTaxRateEdit.Count = 0 Then    ' s.No data to save
                     _genFun.RunScript(Me, "ShowError('Warning','No data to save');", False)
-                    CType(rptRateEditing.Items(0).FindControl("txtReviTaxCode"), HtmlInputText).Focus()
+                    If rptRateEditing.Items.Count > 0 Then CType(rptRateEditing.Items(0).FindControl("txtReviTaxCode"), HtmlInputText).Focus()
                 Else
                     ' The save result is checked as an Object. Only a Boolean result shows a
                     ' message; any other type leaves the page without a message.
@@ -200,6 +200,7 @@ Partial Class OutletTaxRateEditing
         Catch ex As Exception
             Dim _genFun As New GenFunction
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " + ex.Message + " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFun.RunScript(Me, "ShowError('Error','Failed to save data');", False)
         End Try
     End Sub
     <WebMethod()>
@@ -324,25 +325,24 @@ Partial Class OutletTaxRateEditing
         ' Html-encodes the text and marks the filter text in red
         Dim encodedFilter As String = HttpUtility.HtmlEncode(filter)
         ' The filter is HTML-encoded the same way as the text so it matches the encoded text.
-        ' Regex.Escape makes characters such as "." or "(" match literally. "$" is doubled because
-        ' it starts a substitution in a replacement string. Every match is case-insensitive and is
-        ' replaced with the filter's own casing: text "Paracetamol" with filter "PARA" shows as
-        ' "PARAcetamol", with PARA in red.
-        Return Regex.Replace(HttpUtility.HtmlEncode(text), Regex.Escape(encodedFilter), "<span style='color:red'>" & encodedFilter.Replace("$", "$$") & "</span>", RegexOptions.IgnoreCase)
+        ' Regex.Escape makes characters such as "." or "(" match literally. An entity of the text,
+        ' such as &amp;, is matched whole and kept, so no mark lands inside it. Every match is
+        ' case-insensitive and is replaced with the filter's own casing: text "Paracetamol" with
+        ' filter "PARA" shows as "PARAcetamol", with PARA in red.
+        Return Regex.Replace(HttpUtility.HtmlEncode(text), Regex.Escape(encodedFilter) & "|(&#?\w+;)", Function(m) If(m.Groups(1).Success, m.Value, "<span style='color:red'>" & encodedFilter & "</span>"), RegexOptions.IgnoreCase)
     End Function
     Protected Sub btnItemDetails_ServerClick(ByVal sender As Object, ByVal e As EventArgs) Handles btnItemDetails.ServerClick
         'This button fires only when both item and store are present
         Try
             ' CInt(True) is -1, and a bitwise And with -1 keeps the other operand, so the test is
-            ' nonzero only when all four fields have length. A store or item with only one of its
-            ' text and hidden fields filled matches no branch, and focus still moves to the tax
-            ' box.
+            ' nonzero only when all four fields have length. A store or item with its text or its
+            ' hidden field empty, such as a name typed but not picked from the list, is warned of.
             If CInt(txtStore.Value.Length > 0) And hdnStore.Value.Length And CInt(txtItem.Value.Length > 0) And CInt(hdnItem.Value.Length > 0) Then
                 FillRepeater()
-            ElseIf txtStore.Value.Length = 0 And hdnStore.Value.Length = 0 Then
+            ElseIf txtStore.Value.Length = 0 Or hdnStore.Value.Length = 0 Then
                 _genFun.RunScript(Me, "ShowError('Warning','Select any store');", False)
                 Exit Sub
-            ElseIf txtItem.Value.Length = 0 And hdnItem.Value.Length = 0 Then
+            ElseIf txtItem.Value.Length = 0 Or hdnItem.Value.Length = 0 Then
                 _genFun.RunScript(Me, "ShowError('Warning','Select any item');", False)
                 Exit Sub
             End If
