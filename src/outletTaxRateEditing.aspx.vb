@@ -165,12 +165,12 @@ Partial Class OutletTaxRateEditing
                     Next
                 End With
                 'Checking if item/s found for save
-                Dim txt As Object = New Object
+                Dim txt As Object
                 ' This point is reached only when every row passed validation but none had all
                 ' three of tax text, tax code and rate.
                 If lstTaxRateEdit.Count = 0 Then    ' s.No data to save
                     _genFun.RunScript(Me, "ShowError('Warning','No data to save');", False)
-                    If rptRateEditing.Items.Count > 0 Then CType(rptRateEditing.Items(0).FindControl("txtReviTaxCode"), HtmlInputText).Focus()
+                    If rptRateEditing.Items.Count > 0 Then rptRateEditing.Items(0).FindControl("txtReviTaxCode").Focus()
                 Else
                     ' The save result is checked as an Object. Only a Boolean result shows a
                     ' message; any other type leaves the page without a message.
@@ -334,10 +334,9 @@ Partial Class OutletTaxRateEditing
     Protected Sub btnItemDetails_ServerClick(ByVal sender As Object, ByVal e As EventArgs) Handles btnItemDetails.ServerClick
         'This button fires only when both item and store are present
         Try
-            ' CInt(True) is -1, and a bitwise And with -1 keeps the other operand, so the test is
-            ' nonzero only when all four fields have length. A store or item with its text or its
-            ' hidden field empty, such as a name typed but not picked from the list, is warned of.
-            If CInt(txtStore.Value.Length > 0) And hdnStore.Value.Length And CInt(txtItem.Value.Length > 0) And CInt(hdnItem.Value.Length > 0) Then
+            ' The test holds only when all four fields have length. A store or item with its text or
+            ' its hidden field empty, such as a name typed but not picked from the list, is warned of.
+            If txtStore.Value.Length > 0 And hdnStore.Value.Length > 0 And txtItem.Value.Length > 0 And hdnItem.Value.Length > 0 Then
                 FillRepeater()
             ElseIf txtStore.Value.Length = 0 Or hdnStore.Value.Length = 0 Then
                 _genFun.RunScript(Me, "ShowError('Warning','Select any store');", False)
